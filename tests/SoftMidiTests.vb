@@ -9,11 +9,16 @@ Public Class SoftMidiTests
         Return file
     End Function
 
-    <Fact>
-    Public Sub RunsTheFormsCallsInOrder()
+    ' The form's Load: initialize, load a sound font, then set up.
+    Private Shared Sub SetUpLikeTheForm()
         InitializeSoftMidi()
         Assert.Equal(0, LoadSoundFontForSoftMidi(WriteFile("piano.MPF", "font")))
         Assert.Equal(0, SetupSoftMidi(44100, 2, 16, 32, 0))
+    End Sub
+
+    <Fact>
+    Public Sub RunsTheFormsCallsInOrder()
+        SetUpLikeTheForm()
         Assert.Equal(0, LoadMusicForSoftMidi(WriteFile("曲 é.mid", "MThd" & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(6))))
         Assert.Equal(0, PlayMusicForSoftMidi())
         Assert.Equal(0, StopMusicForSoftMidi())
@@ -22,9 +27,7 @@ Public Class SoftMidiTests
 
     <Fact>
     Public Sub ShowsErrorsForWrongMusicAndNothingLoaded()
-        InitializeSoftMidi()
-        Assert.Equal(0, LoadSoundFontForSoftMidi(WriteFile("piano.MPF", "font")))
-        Assert.Equal(0, SetupSoftMidi(44100, 2, 16, 32, 0))
+        SetUpLikeTheForm()
         Assert.NotEqual(0, LoadMusicForSoftMidi(WriteFile("text.mid", "just some text")))
         Assert.NotEqual(0, PlayMusicForSoftMidi())
         TerminateSoftMidi()
