@@ -66,6 +66,9 @@ Public Class MainForm
 		' Reached only after a sound font has loaded: 44100 Hz, 2 channels, 16 bits, 32
 		' instruments, reserved 0.
 		result = SetupSoftMidi(44100, 2, 16, 32, 0)
+        If result <> 0 Then
+            MsgBox("Error = " + CStr(result))
+        End If
 	End Sub
 
 	Private Sub MainForm_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
