@@ -27,8 +27,8 @@ Partial Class MainForm
 	'***********************************************************************************
 	'
 	'	To modify the contents of this procedure, you can use the Windows Form Designer.  
-	'	The recommanded method of modifying generated source is to validate new methods
-	'	your source, and remember a new generation replaces all changes wrote in the 
+	'	The recommended method of modifying generated source is to use the designer,
+	'	and remember a new generation replaces all changes written in the
 	'	generated procedure.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
